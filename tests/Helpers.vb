@@ -1,7 +1,22 @@
 Imports System.Collections.Concurrent
 Imports System.Threading
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+''' <summary>
+''' The tests run one after another in one collection, whose end disposes the program's forms
+''' on the UI thread (Mono's finalizers fail on forms left undisposed at exit).
+''' </summary>
+<CollectionDefinition("UI")>
+Public Class UiCollection
+    Implements ICollectionFixture(Of UiCollection), IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Run(Sub()
+                Global.RatingSun.My.MyProject.Forms.frmMain = Nothing
+                Global.RatingSun.My.MyProject.Forms.frmAbout = Nothing
+                Global.RatingSun.My.MyProject.Forms.frmPreview = Nothing
+            End Sub)
+    End Sub
+End Class
 
 ''' <summary>
 ''' Runs the tests' steps on one STA thread, as the program runs on one, and answers the modal
@@ -38,7 +53,7 @@ Module Ui
                           End Try
                           done.Set()
                       End Sub)
-            done.Wait()
+            If Not done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("A window is left open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.Text)))
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
@@ -79,11 +94,12 @@ Module Ui
     End Function
 
     ''' <summary>
-    ''' The program's main window, shown (and so loaded) once.
+    ''' A new main window of the program, made through My.Forms and shown (and so loaded).
     ''' </summary>
     Public Function MainForm() As frmMain
+        Global.RatingSun.My.MyProject.Forms.frmMain = Nothing
         Dim f As frmMain = Global.RatingSun.My.MyProject.Forms.frmMain
-        If Not f.Visible Then f.Show()
+        f.Show()
         Return f
     End Function
 
@@ -102,7 +118,7 @@ Module Ui
     ''' </summary>
     Public Function UseLibrary(Optional ByVal present As Boolean = True) As String
         Dim path As String = TempPath("iTunes Music Library.xml")
-        If present Then IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "iTunes Music Library.xml"), path)
+        If present Then IO.File.Copy(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(Ui).Assembly.Location), "iTunes Music Library.xml"), path)
         Environment.SetEnvironmentVariable("ITUNES_LIBRARY", path)
         iApp = Nothing
         Return path

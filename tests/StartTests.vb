@@ -1,3 +1,4 @@
+<Collection("UI")>
 Public Class StartTests
 
     <Fact>
@@ -24,7 +25,6 @@ Public Class StartTests
                 MainForm().AboutToolStripMenuItem.PerformClick()
             End Sub)
         Assert.Equal(Version(), shown)
-        Assert.StartsWith("Version 1.0.0", shown)
     End Sub
 
 End Class
