@@ -326,7 +326,7 @@ Public Class frmMain
         PreviewCSV(0)
     End Sub
 
-    Private Sub btnCancelRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelRestore.Click
+    Private Sub btnCancelRestore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancelRestore.Click, btnCancelBackUp.Click
         ' cancel any long processes
         Cancelled = True
     End Sub

@@ -28,7 +28,7 @@ Module modTunes
     Public Function iTunesPresent() As Boolean
         Dim ITuned As ITDETECTORLib.iTunesDetector = Nothing
 
-        iTunesPresent = True
+        iTunesPresent = False
 
         Try
             ITuned = New ITDETECTORLib.iTunesDetector
@@ -704,13 +704,13 @@ NextRow:
                 If rating = 0 Then
                     iTrack.Rating = defaultRating
                     If updateCommentTag Then
-                        iTrack.Comment = setCommentRating(comment, rating)
+                        iTrack.Comment = setCommentRating(comment, defaultRating)
                     End If
                 End If
             Else
                 iTrack.Rating = defaultRating
                 If updateCommentTag Then
-                    iTrack.Comment = setCommentRating(comment, rating)
+                    iTrack.Comment = setCommentRating(comment, defaultRating)
                 End If
             End If
 

@@ -27,6 +27,7 @@ Module Ui
     Private ReadOnly steps As New BlockingCollection(Of Action)
     Private ReadOnly pending As New Queue(Of Object)
     Public ReadOnly Seen As New List(Of String)
+    Private ticker As Windows.Forms.Timer
 
     Sub New()
         Dim worker As New Thread(Sub()
@@ -69,10 +70,11 @@ Module Ui
         For Each a As Object In answers
             pending.Enqueue(a)
         Next
-        Dim ticker As New Windows.Forms.Timer With {.Interval = 100}
+        If ticker IsNot Nothing Then ticker.Dispose()
+        ticker = New Windows.Forms.Timer With {.Interval = 100}
         AddHandler ticker.Tick, Sub()
                                     Dim top As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                                    If pending.Count = 0 Then ticker.Dispose()
+                                    If pending.Count = 0 Then ticker.Stop()
                                     If top Is Nothing OrElse pending.Count = 0 Then Return
                                     Dim field = top.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                     Seen.Add(If(field Is Nothing, top.Text, CStr(field.GetValue(top))))
