@@ -82,17 +82,9 @@ Public Class CsvTests
     Public Sub RestoreFromABackupRatesThePlaylistsTracks()
         UseLibrary()
         Dim path As String = CsvFile("Name,Artist,Album,Rating", """Take Five"",""Dave Brubeck Quartet"",""Time Out"",60")
-        Run(Sub()
-                Dim f As frmMain = MainForm()
-                f.tabMain.SelectedTab = f.tabRestore
-                f.cboRestoreSource.SelectedIndex = enRestoreSource.sCSV
-                f.cboRestoreDestination.SelectedIndex = enRestoreDestination.iTunesLibrary
-                f.cboDestinationPlaylist.SelectedIndex = 1
-                Answer(path, DialogResult.Yes, DialogResult.OK)
-                f.btnRestore.PerformClick()
-            End Sub)
+        Dim tracks As iTunesLib.IITTrackCollection = RestoreIntoLibrary(enRestoreSource.sCSV, False, path, DialogResult.Yes, DialogResult.OK)
         Assert.Equal("Restore complete: 1 ratings written.", Seen.Last())
-        Assert.Equal(60, playlistByName("Jazz", sourceByName("Library")).Tracks.Item(3).Rating)
+        Assert.Equal(60, tracks.Item(5).Rating)
     End Sub
 
 End Class

@@ -127,3 +127,27 @@ Module Ui
     End Function
 
 End Module
+
+Module Jobs
+
+    ''' <summary>
+    ''' Restores into the "Library" playlist through the Restore tab, answering the windows that
+    ''' it opens with answers, and returns that playlist's tracks.
+    ''' </summary>
+    Public Function RestoreIntoLibrary(ByVal source As enRestoreSource, ByVal overwrite As Boolean, ByVal ParamArray answers() As Object) As iTunesLib.IITTrackCollection
+        Dim tracks As iTunesLib.IITTrackCollection = Nothing
+        Run(Sub()
+                Dim f As frmMain = MainForm()
+                f.tabMain.SelectedTab = f.tabRestore
+                f.cboRestoreSource.SelectedIndex = source
+                f.cboRestoreDestination.SelectedIndex = enRestoreDestination.iTunesLibrary
+                f.cboDestinationPlaylist.SelectedIndex = 0
+                f.chkOverwrite.Checked = overwrite
+                Answer(answers)
+                f.btnRestore.PerformClick()
+                tracks = playlistByName("Library", sourceByName("Library")).Tracks
+            End Sub)
+        Return tracks
+    End Function
+
+End Module

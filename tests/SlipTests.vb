@@ -54,7 +54,7 @@ Public Class SlipTests
     Public Sub DefaultRatingGoesToUnratedTracksAndTheirComments()
         Dim tracks As iTunesLib.IITTrackCollection = DefaultRatings(False)
         Assert.Equal({100, 80, 60, 40, 60, 60}, tracks.Select(Function(t) t.Rating))
-        Assert.Equal({"", "Studio take", "{Rating=60}", "", "{Rating=60}", "Piano {Rating=60} live"}, tracks.Select(Function(t) t.Comment))
+        Assert.Equal({"", "Studio take {Rating=60}", "{Rating=60}", "", "{Rating=60}", "Piano {Rating=60} live"}, tracks.Select(Function(t) t.Comment))
     End Sub
 
     <Fact>
