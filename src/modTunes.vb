@@ -439,9 +439,9 @@ DeleteLockFile:
                     If Cancelled Then Exit For
                 End If
 
-                sLine = """" & MakeStr(row.Item("Name")) & ""","
-                sLine &= """" & MakeStr(row.Item("Artist")) & ""","
-                sLine &= """" & MakeStr(row.Item("Album")) & ""","
+                sLine = """" & MakeStr(row.Item("Name")).Replace("""", """""") & ""","
+                sLine &= """" & MakeStr(row.Item("Artist")).Replace("""", """""") & ""","
+                sLine &= """" & MakeStr(row.Item("Album")).Replace("""", """""") & ""","
                 sLine &= MakeInt(row.Item("Rating"))
                 s.WriteLine(sLine)
                 tracks += 1

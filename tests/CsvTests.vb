@@ -45,6 +45,23 @@ Public Class CsvTests
     End Sub
 
     <Fact>
+    Public Sub QuotesWrittenToABackupReadBackTheSame()
+        Dim path As String = TempPath("quotes.csv")
+        Dim back As DataTable = Nothing
+        Run(Sub()
+                Dim t As DataTable = getCSVtrackList(CsvFile(Backup), 1)
+                t.Rows(0)("Name") = "Rain, ""Again"""
+                t.Rows(0)("Artist") = "Ada ""Red"" Moss"
+                Assert.Equal(1, writeCSVfile(t, path))
+                Answer(DialogResult.OK)
+                back = getCSVtrackList(path)
+            End Sub)
+        Assert.Empty(Seen)
+        Assert.Equal("Rain, ""Again""", back.Rows(0)("Name"))
+        Assert.Equal("Ada ""Red"" Moss", back.Rows(0)("Artist"))
+    End Sub
+
+    <Fact>
     Public Sub FileWithoutARequiredColumnIsNotImported()
         Dim t As DataTable = Nothing
         Run(Sub()
