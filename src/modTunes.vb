@@ -703,12 +703,14 @@ NextRow:
                 ' rating.
                 If rating = 0 Then
                     iTrack.Rating = defaultRating
+                    tracks2 += 1
                     If updateCommentTag Then
                         iTrack.Comment = setCommentRating(comment, defaultRating)
                     End If
                 End If
             Else
                 iTrack.Rating = defaultRating
+                tracks2 += 1
                 If updateCommentTag Then
                     iTrack.Comment = setCommentRating(comment, defaultRating)
                 End If
@@ -772,7 +774,7 @@ NextRow:
             Cancelled = False
             tracks2 = 0
             For Each iTrack In playlist.Tracks
-                If Cancelled Then Return tracks
+                If Cancelled Then Return tracks2
 
                 Application.DoEvents()
 

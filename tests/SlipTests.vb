@@ -55,6 +55,13 @@ Public Class SlipTests
         Dim tracks As iTunesLib.IITTrackCollection = DefaultRatings(False)
         Assert.Equal({100, 80, 60, 40, 60, 60}, tracks.Select(Function(t) t.Rating))
         Assert.Equal({"", "Studio take {Rating=60}", "{Rating=60}", "", "{Rating=60}", "Piano {Rating=60} live"}, tracks.Select(Function(t) t.Comment))
+        ' The count returned is of the tracks given the default: the unrated ones, then all.
+        UseLibrary()
+        Run(Sub()
+                Dim library As iTunesLib.IITPlaylist = playlistByName("Library", sourceByName("Library"))
+                Assert.Equal(3, writeDefaultTrackRatings(library, 60, True, False))
+                Assert.Equal(6, writeDefaultTrackRatings(library, 60, False, False))
+            End Sub)
     End Sub
 
     <Fact>
