@@ -492,13 +492,13 @@ Public Class frmMain
     ''' The playlist list is reloaded on every click of the combo, so it reflects the current
     ''' library.
     ''' </summary>
-    Private Sub cboDefaultRatingLibrary_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDefaultRatingPlaylist.Click
+    Private Sub cboDefaultRatingPlaylist_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDefaultRatingPlaylist.Click
         If Not CheckiTunes() Then Exit Sub
         Dim s As iTunesLib.IITSource = sourceByName("library")
         loadPlaylistCombo(cboDefaultRatingPlaylist, s)
     End Sub
 
-    Private Sub cboDefaultRatingLibrary_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDefaultRatingPlaylist.SelectedIndexChanged
+    Private Sub cboDefaultRatingPlaylist_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDefaultRatingPlaylist.SelectedIndexChanged
 
     End Sub
 
