@@ -208,10 +208,10 @@ Public Class frmMain
                         If dlgDestinationCSV.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Try
                         ' A result of -1 means failure with the reason in lastError; the error is
                         ' cleared after it is shown so a later run does not report it again.
-                        Dim bal As Integer = writeCSVfile(t, dlgDestinationCSV.FileName, True)
+                        Dim records As Integer = writeCSVfile(t, dlgDestinationCSV.FileName, True)
 
                         ' check for error
-                        If bal = -1 Then
+                        If records = -1 Then
                             If lastError <> "" Then
                                 MsgBox(lastError, MsgBoxStyle.Exclamation)
                                 lastError = ""
@@ -219,7 +219,7 @@ Public Class frmMain
                             End If
                         End If
 
-                        MsgBox("Backup complete: " & bal & " records written.")
+                        MsgBox("Backup complete: " & records & " records written.")
 
                     Case enRatingDestination.iTunesCommentTag
                         ' just wrtie the comment rating

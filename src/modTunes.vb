@@ -26,18 +26,18 @@ Module modTunes
     Public iApp As iTunesLib.iTunesApp = Nothing
 
     Public Function iTunesPresent() As Boolean
-        Dim ITuned As ITDETECTORLib.iTunesDetector = Nothing
+        Dim detector As ITDETECTORLib.iTunesDetector = Nothing
 
         iTunesPresent = False
 
         Try
-            ITuned = New ITDETECTORLib.iTunesDetector
+            detector = New ITDETECTORLib.iTunesDetector
         Catch ex As Exception
             GoTo QuitNOK
         End Try
 
-        If ITuned IsNot Nothing Then
-            If ITuned.IsiTunesAvailable Then
+        If detector IsNot Nothing Then
+            If detector.IsiTunesAvailable Then
                 iTunesPresent = True
             Else
                 GoTo QuitNOK
@@ -357,18 +357,18 @@ QuitNOK:
             '*** Setup our Data Adapter   ******
             '*** and Fill the data table   ******
             '*** using our SQL query       ******
-            Dim cmd As OleDbDataAdapter
-            cmd = New OleDbDataAdapter(strSQL, connString)
+            Dim adapter As OleDbDataAdapter
+            adapter = New OleDbDataAdapter(strSQL, connString)
 
             Try
                 ' When Fill fails, the message is shown and the empty skeleton table is returned.
-                cmd.Fill(playerTrackTable)
+                adapter.Fill(playerTrackTable)
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Warning")
                 GoTo DeleteLockFile
             End Try
 
-            cmd.Dispose()
+            adapter.Dispose()
 
 
             '*** Quick Error Check - make sure that    ******
@@ -676,7 +676,7 @@ NextRow:
         Dim Tracks As Integer = 0
         Dim trackCount As Integer
         Dim modMin As Integer
-        Dim tracks2 As Integer = 0
+        Dim tracksChanged As Integer = 0
 
 
         trackCount = playlist.Tracks.Count
@@ -692,7 +692,7 @@ NextRow:
                 frmMain.SetStatus(Tracks, trackCount, "Updating track " & Tracks & " of " & trackCount)
             End If
 
-            If Cancelled Then Return tracks2
+            If Cancelled Then Return tracksChanged
 
             comment = MakeStr(iTrack.Comment)
 
@@ -703,14 +703,14 @@ NextRow:
                 ' rating.
                 If rating = 0 Then
                     iTrack.Rating = defaultRating
-                    tracks2 += 1
+                    tracksChanged += 1
                     If updateCommentTag Then
                         iTrack.Comment = setCommentRating(comment, defaultRating)
                     End If
                 End If
             Else
                 iTrack.Rating = defaultRating
-                tracks2 += 1
+                tracksChanged += 1
                 If updateCommentTag Then
                     iTrack.Comment = setCommentRating(comment, defaultRating)
                 End If
@@ -720,7 +720,7 @@ NextRow:
 
         Next
 
-        Return tracks2
+        Return tracksChanged
 
     End Function
 
@@ -749,10 +749,10 @@ NextRow:
         Dim tracks As Integer
         Dim rating As Integer
         Dim commentTag As String
-        Dim rating2 As Integer
+        Dim commentRating As Integer
         Dim trackCount As Integer
         Dim modMin As Integer
-        Dim tracks2 As Integer
+        Dim tracksChanged As Integer
 
 
         Dim row As DataRow
@@ -772,9 +772,9 @@ NextRow:
         Try
             lastError = ""
             Cancelled = False
-            tracks2 = 0
+            tracksChanged = 0
             For Each iTrack In playlist.Tracks
-                If Cancelled Then Return tracks2
+                If Cancelled Then Return tracksChanged
 
                 Application.DoEvents()
 
@@ -791,27 +791,27 @@ NextRow:
                     ' unless Overwrite is set.
                     If Not Overwrite And commentTag.Contains("{Rating=") Then GoTo NextTrack
 
-                    rating2 = getCommentRating(commentTag)
-                    If rating2 > 0 And Not Overwrite Then GoTo NextTrack
+                    commentRating = getCommentRating(commentTag)
+                    If commentRating > 0 And Not Overwrite Then GoTo NextTrack
 
                     iTrack.Comment = setCommentRating(commentTag, rating)
-                    tracks2 += 1
+                    tracksChanged += 1
                 Else
 
                     '*** Extract ratings from Comment tag ***
                     If rating > 0 And Not Overwrite Then GoTo NextTrack
 
                     ' A comment without a tag parses as 0, which nonZeroOnly then skips.
-                    rating2 = getCommentRating(MakeStr(iTrack.Comment))
-                    If rating2 = 0 And nonZeroOnly Then GoTo NextTrack
+                    commentRating = getCommentRating(MakeStr(iTrack.Comment))
+                    If commentRating = 0 And nonZeroOnly Then GoTo NextTrack
 
-                    iTrack.Rating = rating2
-                    tracks2 += 1
+                    iTrack.Rating = commentRating
+                    tracksChanged += 1
 
                 End If
                 ' Progress is reported only for changed tracks, because skipped tracks jump past
                 ' this line.
-                frmMain.SetStatus(tracks, trackCount, "Updating track " & tracks2 & "...")
+                frmMain.SetStatus(tracks, trackCount, "Updating track " & tracksChanged & "...")
 NextTrack:
                 tracks += 1
             Next
@@ -821,7 +821,7 @@ NextTrack:
             Return -1
         End Try
 
-        Return tracks2
+        Return tracksChanged
     End Function
 
     Private Function getTrackListDataTable() As System.Data.DataTable
