@@ -294,8 +294,7 @@ Public Class frmMain
 
         If dlgOpenCSV.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-        Dim t As New DataTable
-        t = getCSVtrackList(dlgOpenCSV.FileName, returnRows, False)
+        Dim t As DataTable = getCSVtrackList(dlgOpenCSV.FileName, returnRows, False)
 
         ' An empty result shows a message instead of an empty preview window.
         If t.Rows.Count = 0 Then

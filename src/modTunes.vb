@@ -286,14 +286,10 @@ QuitNOK:
 
                 '*** Optionally discard all tracks with zero ratings. ***
                 If Not (nonZeroOnly And Rating = 0) Then
-                    Dim trackName As String = song.TrackName
-                    Dim album As String = song.Album
-                    Dim artist As String = song.Artist
-
                     Dim row As DataRow = tracksTable.Rows.Add()
-                    row("Name") = trackName
-                    row("Artist") = artist
-                    row("Album") = album
+                    row("Name") = song.TrackName
+                    row("Artist") = song.Artist
+                    row("Album") = song.Album
                     row("Rating") = Rating
                 End If
 
@@ -762,7 +758,6 @@ NextRow:
         tracks = 0
         trackCount = playlist.Tracks.Count
         modMin = Math.Max(CInt(trackCount / 20), 1)
-        tracks = 0
 
         If MsgBox("You are about to make permanent changes to your iTunes library (which you will not be able to undo). Do you want to continue?" _
                   , MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Warning") <> MsgBoxResult.Yes Then
